@@ -477,7 +477,7 @@ Module Module1
             If (s2 = 0 And lhd(Li) = 0) Then
             ElseIf s2 = 1 Then
                 blset = Trim(Str(lhd(Li)))
-                blset = StrDup(k1 - Len(blset), "0") + blset
+                blset = StrDup(CInt(k1) - Len(blset), "0") + blset
                 s = s + blset
             Else
                 blset = Trim(Str(lhd(Li)))
