@@ -1,0 +1,20 @@
+Imports TabaichoKaijyo.Module1
+Imports Xunit
+
+Public Class Module1Tests
+
+    <Fact>
+    Public Sub FactorialOfZeroAndOneIsOne()
+        Assert.Equal("1", FKAIJYO("0", 8))
+        Assert.Equal("1", FKAIJYO("1", 8))
+    End Sub
+
+    ' Carries between blocks and zero padding of inner blocks, at both ends of K's range.
+    <Theory>
+    <InlineData("99", "99", 1, "9801")>
+    <InlineData("999999999", "999999999", 9, "999999998000000001")>
+    Public Sub MultiplyCarriesAndPadsBlocks(a As String, b As String, k As Integer, product As String)
+        Assert.Equal(product, FMU(a, b, k))
+    End Sub
+
+End Class
