@@ -27,15 +27,13 @@ Module Module1
     '    1 + 168 +( - 2)  =  167(2)
     '    strw1, strw2, strw3???????????  - 32768 - 32767
     '    ???strw3????
-    Function newFPL(ByRef strw1 As String, ByRef strw2 As String, ByRef kw As Integer) As String
+    Function newFPL(ByVal strw1 As String, ByVal strw2 As String, ByRef kw As Integer) As String
         Dim fg As String = "+"
         Dim fg2 As String = "+"
         Dim fg3 As String
         '?????????????
         If Left(strw1, 1) = "-" Then
             fg = "-"
-            ' The parameter is ByRef, so removing the sign here also changes the caller's
-            ' variable.
             strw1 = Right(strw1, Len(strw1) - 1)        'strw1???????
         End If
         If Left(strw2, 1) = "-" Then
@@ -101,7 +99,7 @@ Module Module1
     '    ???1, strw2????strw3 ???kw???b????(^_^)
     '    strw1, strw2, strw3???????????  - 32768 - 32767
     '    ???strw3????
-    Function newFMN(ByRef strw1 As String, ByRef strw2 As String, ByRef kw As Integer) As String
+    Function newFMN(ByVal strw1 As String, ByVal strw2 As String, ByRef kw As Integer) As String
         Dim fg As String = "+"
         Dim fg2 As String = "+"
         Dim fg3 As String
@@ -144,7 +142,7 @@ Module Module1
     '#####################################################
     '###?????????(-??++)(?????????????
     '    ???????(kw)????????strw1 * strw2
-    Function newFMU(ByRef strw1 As String, ByRef strw2 As String, ByRef kw As Integer) As String
+    Function newFMU(ByVal strw1 As String, ByVal strw2 As String, ByRef kw As Integer) As String
         Dim fg As String = "+"
         Dim fg2 As String = "+"
         Dim fg3 As String

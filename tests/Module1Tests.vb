@@ -17,4 +17,16 @@ Public Class Module1Tests
         Assert.Equal(product, FMU(a, b, k))
     End Sub
 
+    ' A negative operand held in the caller's variable keeps its sign, so a second call gives the same result.
+    <Fact>
+    Public Sub SignedOperationsKeepTheCallersNegativeOperand()
+        Dim a As String = "-2"
+        For Each pass In {1, 2}
+            Assert.Equal("-1", newFPL("1", a, 1))
+            Assert.Equal("3", newFMN("1", a, 1))
+            Assert.Equal("-6", newFMU("3", a, 1))
+        Next
+        Assert.Equal("-2", a)
+    End Sub
+
 End Class
