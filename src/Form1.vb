@@ -49,6 +49,8 @@ Partial Public Class Form1
         eSec1 = Second(Now)
         ' Whole seconds from clock readings, e.g. 10:59:58 to 11:00:03 gives 3600 - 3540 - 55 = 5.
         etime = (eHour1 - sHour0) * 60 * 60 + (eMin1 - sMin0) * 60 + (eSec1 - sSec0)
+        ' A run that passes midnight adds the day's seconds.
+        If etime < 0 Then etime = etime + 24 * 60 * 60
         lblTime.Text = Str(etime)
         Cursor.Current = Cursors.Default
     End Sub
