@@ -396,7 +396,7 @@ Module Module1
         k1 = kw         ' ????????
         ' Both k3 and the block products are Long. A block product reaches (k3-1)^2 plus a carry,
         ' so k1 must stay small enough for that to fit.
-        k3 = CInt(10 ^ k1)    '????????
+        k3 = 10 ^ k1    '????????
         Li = Len(strw1)
         Lj = Li Mod k1
         If Lj > 0 Then
